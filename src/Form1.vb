@@ -60,6 +60,9 @@ Partial Public Class Form1
 
     Public starting As Integer
     Public oktoclose As Boolean 'set only when user presses Apply and Hide. Allows the form to close during the Closing event.
+    Public temp1 As Integer 'minutes of the countdown that Run Immediately and Reset Quota start
+    Private mouseTop, mouseLeft, posTop, posLeft As Integer 'where the title strip drag started
+    Private moveFrm As Boolean
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click 'Apply and Hide / OK
         ' Each mode has its own pair of time fields: RadioButton4 is checked against
@@ -158,12 +161,12 @@ Partial Public Class Form1
     ''' Refuses every close while oktoclose is False. Button3 sets it just before calling Close, so
     ''' that is the only path that lets the form close.
     ''' </summary>
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If oktoclose = False Then
             e.Cancel = True
         End If
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) 'this sub initializes the settings on first load, based on what's in the My.Settings... file.
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load 'this sub initializes the settings on first load, based on what's in the My.Settings... file.
 
         ' Shown before the firstload and Timer2 checks below read runningform's state.
         runningform.Show() 'start the timeout control timers running at the very start of this program
@@ -174,9 +177,10 @@ Partial Public Class Form1
         Try
             ' Any exception here is swallowed and the form stays visible.
             If runningform.firstload = True And My.Settings.enabled = True And My.Settings.overtime = False Then
+                ' ShowInTaskbar recreates the window: set before it is hidden, as Mono hangs otherwise.
+                Me.ShowInTaskbar = False
                 Me.WindowState = FormWindowState.Minimized
                 Me.Visible = False
-                Me.ShowInTaskbar = False
             End If
         Catch ex As Exception
         End Try
