@@ -87,8 +87,9 @@ Module Ui
         Return DialogResult.OK
     End Function
 
-    ''' <summary>Opens the control panel and unlocks it with the password.</summary>
+    ''' <summary>Opens the control panel after the start (its countdown doesn't start by itself) and unlocks it.</summary>
     Function Unlocked() As DravaNix.Form1
+        Forms.runningform.firstload = False
         Dim panel = Forms.Form1
         panel.Show()
         panel.TextBox1.Text = "secret"
