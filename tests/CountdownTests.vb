@@ -166,8 +166,11 @@ Public Class CountdownTests
                   Dim panel = Counting(1)
                   Dim running = Forms.runningform
                   Assert.True(WaitFor(Function() Settings.resume1))
+                  panel.Close()
+                  Assert.False(panel.IsDisposed)
                   DravaNix.shuttingdown.sesend(Nothing, New Microsoft.Win32.SessionEndingEventArgs(Microsoft.Win32.SessionEndReasons.Logoff))
-                  Assert.True(panel.oktoclose And Forms.pausescreen.oktoclose And Forms.quotaover.oktoclose)
+                  panel.Close()
+                  Assert.True(panel.IsDisposed And Forms.pausescreen.oktoclose And Forms.quotaover.oktoclose)
                   Settings.resume1 = False
                   DravaNix.shuttingdown.sesended(Nothing, New Microsoft.Win32.SessionEndedEventArgs(Microsoft.Win32.SessionEndReasons.Logoff))
                   Assert.True(running.IsDisposed And Settings.resume1)
