@@ -55,7 +55,7 @@ Public Class CountdownTests
                   Assert.Equal("-s -t 10 -c DravaNix Scheduled Shutdown" & vbLf, Log())
 
                   Settings.quotaon = 1
-                  Dim command = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "command")
+                  Dim command = InHome("command")
                   IO.File.WriteAllText(command, "#!/bin/sh" & vbLf & "touch ""$0.ran""" & vbLf)
                   Process.Start("chmod", "+x " & command).WaitForExit()
                   Settings.customfile = command
@@ -183,7 +183,7 @@ Public Class CountdownTests
         RunUi(Sub()
                   Dim helper = IO.Path.Combine(Application.StartupPath, "bt6.bat")
                   Dim standIn = IO.File.ReadAllText(helper)
-                  Dim started = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "helper")
+                  Dim started = InHome("helper")
                   IO.File.WriteAllText(helper, "#!/bin/sh" & vbLf & "touch " & started & vbLf)
                   Try
                       Forms.runningform.Show()

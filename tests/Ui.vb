@@ -17,9 +17,14 @@ Module Ui
         Return DravaNix.My.MySettings.Default
     End Function
 
+    ''' <summary>A file in the test run's own HOME.</summary>
+    Function InHome(ByVal name As String) As String
+        Return IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), name)
+    End Function
+
+    ''' <summary>What the shutdown stand-in recorded.</summary>
     Function Log() As String
-        Dim path = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "shutdown.log")
-        Return If(IO.File.Exists(path), IO.File.ReadAllText(path), "")
+        Return If(IO.File.Exists(InHome("shutdown.log")), IO.File.ReadAllText(InHome("shutdown.log")), "")
     End Function
 
     ''' <summary>Runs body with default settings but the given ones, a password "secret" and no first run.</summary>
@@ -29,7 +34,7 @@ Module Ui
             Sub()
                 Shown.Clear()
                 Answer = Function(f) DialogResult.Cancel
-                IO.File.Delete(IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "shutdown.log"))
+                IO.File.Delete(InHome("shutdown.log"))
                 Microsoft.Win32.Registry.CurrentUser.CreateSubKey(RunKey).Close()
                 Settings.Reset()
                 Settings.firstrun = False
