@@ -1,7 +1,7 @@
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
     Public passtime As Integer
     Public unlocked As Boolean
 
@@ -14,7 +14,7 @@ Partial Class Form1
     Friend WithEvents Label13 As System.Windows.Forms.Label
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If TextBox1.Text = My.Settings.password Then 'Is the password correct?
+        If passwordenter.passwordmatches(TextBox1.Text) Then 'Is the password correct?
             TextBox1.Text = ""
             If My.Forms.runningform.Timer1.Enabled = True Then
                 My.Forms.runningform.Timer1.Enabled = False
@@ -258,11 +258,9 @@ Partial Class Form1
         My.Forms.passwordenter.TextBox1.Text = ""
         My.Forms.passwordenter.TextBox2.Text = ""
         My.Forms.passwordenter.ShowDialog()
-        If My.Forms.passwordenter.DialogResult = Windows.Forms.DialogResult.OK Then
-            If My.Forms.passwordenter.TextBox1.Text = My.Forms.passwordenter.TextBox2.Text Then
-                My.Settings.password = My.Forms.passwordenter.TextBox1.Text
+        If My.Forms.passwordenter.DialogResult = Windows.Forms.DialogResult.OK And My.Forms.passwordenter.TextBox1.Text = My.Forms.passwordenter.TextBox2.Text Then
+            My.Settings.password = passwordenter.hashpassword(My.Forms.passwordenter.TextBox1.Text)
 
-            End If
         Else
             MsgBox("The password has NOT been changed.", MsgBoxStyle.Information)
 
@@ -275,7 +273,7 @@ Partial Class Form1
         If passtime > 1 Then
             My.Forms.runningform.firstload = False
             oktoclose = True
-            Shell(Application.StartupPath & "\bt7.bat", AppWinStyle.Hide, True)
+            Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True)
             Sleep(3000)
             Me.Close()
         End If

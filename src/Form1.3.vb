@@ -454,9 +454,8 @@ afterMessage:
                 runningform.warningmin = NumericUpDown4.Value
                 runningform.warningtime = DateTime.Now.AddMinutes(temp1 - NumericUpDown4.Value)
             End If
+            MsgBox("The Quota has been reset, and the Timer is running.", MsgBoxStyle.Information)
         End If
-        ' This message is shown after every path through the validation above.
-        MsgBox("The Quota has been reset, and the Timer is running.", MsgBoxStyle.Information)
     End Sub
 
     

@@ -18,13 +18,12 @@ Partial Public Class Form1
                 passwordenter.ShowDialog()
                 ' Set their password, etc. for future use
 
-                If passwordenter.DialogResult = DialogResult.OK Then
-                    If passwordenter.TextBox1.Text = passwordenter.TextBox2.Text Then
-                        'code that handles the case where both entries are the same
-                        My.Settings.password = passwordenter.TextBox1.Text
-                        My.Settings.newpass = False
-                        My.Settings.firstrun = False
-                    End If
+                ' Differing entries are refused as a Cancel is.
+                If passwordenter.DialogResult = DialogResult.OK And passwordenter.TextBox1.Text = passwordenter.TextBox2.Text Then
+                    'code that handles the case where both entries are the same
+                    My.Settings.password = passwordenter.hashpassword(passwordenter.TextBox1.Text)
+                    My.Settings.newpass = False
+                    My.Settings.firstrun = False
 
                     Dim answer As MsgBoxResult
                     answer = MsgBox("Would you like to view the help documentation now?", MsgBoxStyle.YesNo)
@@ -418,9 +417,10 @@ Partial Public Class Form1
         ofile.Filter = "Batch Files (*.bat)|*.bat|Programs (*.exe)|*.exe|All Files (*.*)|*.*"
         ofile.Title = "Select Custom Command"
         ofile.Multiselect = True
-        ofile.ShowDialog(Me)
-
-        My.Settings.customfile = ofile.FileName
+        ' A cancelled dialog keeps the file chosen before.
+        If ofile.ShowDialog(Me) = DialogResult.OK Then
+            My.Settings.customfile = ofile.FileName
+        End If
 
     End Sub
 
@@ -457,7 +457,8 @@ Partial Public Class Form1
         Try
             System.Diagnostics.Process.Start(DocName)
             Return True
-        Catch
+        Catch ex As Exception
+            MsgBox("The system browser could not be opened: " & ex.Message, MsgBoxStyle.Exclamation)
             Return False
         End Try
     End Function

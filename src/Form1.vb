@@ -78,7 +78,7 @@ Partial Public Class Form1
             Me.Hide()
             ' Runs bt7.bat with a hidden window and waits for it to exit. A fixed pause follows,
             ' and the settings below are written only after both.
-            Shell(Application.StartupPath & "\bt7.bat", AppWinStyle.Hide, True)
+            Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True)
             Sleep(3000)
             ' Convert.ToInt32 rounds a fractional Decimal to the nearest even integer, so 2.5
             ' becomes 2. Whole values pass through unchanged.
@@ -140,6 +140,7 @@ Partial Public Class Form1
             Dim Key As RegistryKey = Registry.CurrentUser.OpenSubKey(
               "Software\Microsoft\Windows\CurrentVersion\Run", True)
             Key.SetValue(name, path)
+            Key.Close()
         Catch ex As Exception
             MsgBox("This user does not have access to change their personal settings in the Registry. Timeout cannot be set to startup automatically until this permissions problem is resolved.")
             Me.CheckBox2.Checked = False
@@ -151,6 +152,7 @@ Partial Public Class Form1
                "Software\Microsoft\Windows\CurrentVersion\Run", True)
             ' With False, a value that is already absent does not raise an error.
             Key.DeleteValue(name, False)
+            Key.Close()
         Catch ex As Exception
             ' CheckBox2 is re-checked because the Run entry may still be present.
             MsgBox("This user does not have access to change their personal settings in the Registry. Timeout cannot unset itself from starting up automatically until this permissions problem is resolved.")
@@ -329,6 +331,7 @@ Partial Public Class Form1
             If regKey.GetValue("EnableBalloonTips") <> 1 Then
                 ToolTip1.IsBalloon = False
             End If
+            regKey.Close()
         Catch ex As Exception
         End Try
 

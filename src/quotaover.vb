@@ -3,9 +3,9 @@ Public Class quotaover
     Public pausedisabletick As Integer = 0
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         'finish closing operations
-        If TextBox1.Text = My.Settings.password Then
+        If passwordenter.passwordmatches(TextBox1.Text) Then
             runningform.Timer3.Enabled = False
-            Shell(Application.StartupPath & "\bt7.bat", AppWinStyle.Hide, True, -1)
+            Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True, -1)
             runningform.Close()
             My.Settings.overtime = False
             If My.Settings.quotaon = 1 Then

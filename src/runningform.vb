@@ -100,11 +100,9 @@ Public Class runningform
             RemoveHandler SystemEvents.SessionEnding, AddressOf shuttingdown.sesend
             RemoveHandler SystemEvents.PowerModeChanged, AddressOf suspend.suspending
             RemoveHandler SystemEvents.PowerModeChanged, AddressOf suspend.suspended
-            ' The session switch handler is removed under the same setting that decided whether
-            ' Load added it.
-            If My.Settings.disableautopause = False Then
+            ' The session switch handler is removed whatever the setting is now: it may have
+            ' changed since Load added it, and removing one that was not added does nothing.
             RemoveHandler SystemEvents.SessionSwitch, AddressOf suspend.seslock
-            End If
 
         Catch ex As Exception
             Return
@@ -206,7 +204,7 @@ Public Class runningform
                     Start("shutdown", "-s -t 10 -c " & Chr(34) & "DravaNix Scheduled Shutdown" & Chr(34))
                 End If
                 ' Wait is True, so the UI thread is blocked until the batch file exits.
-                Shell(Application.StartupPath & "\bt7.bat", AppWinStyle.Hide, True)
+                Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True)
                 Me.Close()
             End If
         Else
@@ -255,29 +253,32 @@ Public Class runningform
                                 warningmin = My.Settings.warningtime2
                                 warningtime = DateTime.Now.AddMinutes(My.Settings.min1 + My.Settings.hour1 * 60 - My.Settings.warningtime2)
                             End If
+                            ' The new day's quota counts from today, and its warning is due later.
+                            today = DateTime.Today
+                        Else
+                            warning.Label2.Text = warningmin
+                            warned = True
+                            My.Settings.warned = True
+                            warning.Show()
                         End If
-                        warning.Label2.Text = warningmin
-                        warned = True
-                        My.Settings.warned = True
-                        warning.Show()
                     End If
                     If timeleft <= TimeSpan.Zero Then
                         If logoff = 0 Then
                             My.Settings.overtime = True
                             Timer2.Enabled = False
                             Start("shutdown", "/l")
-                            Shell(Application.StartupPath & "\bt7.bat", AppWinStyle.Hide, True)
+                            Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True)
                             Me.Close()
                         ElseIf logoff = 1 Then
                             My.Settings.overtime = True
                             Timer2.Enabled = False
                             Start("shutdown", "-s -t 10 -c " & Chr(34) & "DravaNix Scheduled Shutdown" & Chr(34))
-                            Shell(Application.StartupPath & "\bt7.bat", AppWinStyle.Hide, True)
+                            Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True)
                             Me.Close()
                         ElseIf logoff = 2 Then
                             ' Waits at most 5 seconds for the batch file. Online time then counts
                             ' as over, and polling slows to every 5 seconds.
-                            Shell(Application.StartupPath & "\bt.bat", AppWinStyle.Hide, True, 5000)
+                            Shell(Chr(34) & Application.StartupPath & "\bt.bat" & Chr(34), AppWinStyle.Hide, True, 5000)
                             My.Settings.onlineover = True
                             Timer2.Interval = 5000
                         End If
@@ -318,15 +319,15 @@ Public Class runningform
                     ' One batch run per tick if any listed browser is found. With the 5-second
                     ' interval, browsers are checked again every 5 seconds.
                     If ProcessesRunning("chrome") >= 1 Then
-                        Shell(Application.StartupPath & "\bt.bat", AppWinStyle.Hide, True, 5000)
+                        Shell(Chr(34) & Application.StartupPath & "\bt.bat" & Chr(34), AppWinStyle.Hide, True, 5000)
                     ElseIf ProcessesRunning("iexplore") >= 1 Then
-                        Shell(Application.StartupPath & "\bt.bat", AppWinStyle.Hide, True, 5000)
+                        Shell(Chr(34) & Application.StartupPath & "\bt.bat" & Chr(34), AppWinStyle.Hide, True, 5000)
                     ElseIf ProcessesRunning("safari") >= 1 Then
-                        Shell(Application.StartupPath & "\bt.bat", AppWinStyle.Hide, True, 5000)
+                        Shell(Chr(34) & Application.StartupPath & "\bt.bat" & Chr(34), AppWinStyle.Hide, True, 5000)
                     ElseIf ProcessesRunning("opera") >= 1 Then
-                        Shell(Application.StartupPath & "\bt.bat", AppWinStyle.Hide, True, 5000)
+                        Shell(Chr(34) & Application.StartupPath & "\bt.bat" & Chr(34), AppWinStyle.Hide, True, 5000)
                     ElseIf ProcessesRunning("firefox") >= 1 Then
-                        Shell(Application.StartupPath & "\bt.bat", AppWinStyle.Hide, True, 5000)
+                        Shell(Chr(34) & Application.StartupPath & "\bt.bat" & Chr(34), AppWinStyle.Hide, True, 5000)
                     End If
                 ElseIf My.Settings.onlineover = False Then
                     timeleft = endtime - DateTime.Now
@@ -349,11 +350,14 @@ Public Class runningform
                                 warningmin = My.Settings.warningtime2
                                 warningtime = DateTime.Now.AddMinutes(My.Settings.min1 + My.Settings.hour1 * 60 - My.Settings.warningtime2)
                             End If
+                            ' The new day's quota counts from today, and its warning is due later.
+                            today = DateTime.Today
+                        Else
+                            warning.Label2.Text = warningmin
+                            warned = True
+                            My.Settings.warned = True
+                            warning.Show()
                         End If
-                        warning.Label2.Text = warningmin
-                        warned = True
-                        My.Settings.warned = True
-                        warning.Show()
                     End If
                     If timeleft <= TimeSpan.Zero Then
 
@@ -368,9 +372,9 @@ Public Class runningform
                         ElseIf logoff = 3 Then
                             ' Wait is False, so the custom file runs alongside and closing
                             ' continues immediately.
-                            Shell(My.Settings.customfile, AppWinStyle.NormalNoFocus, False)
+                            Shell(Chr(34) & My.Settings.customfile & Chr(34), AppWinStyle.NormalNoFocus, False)
                         End If
-                        Shell(Application.StartupPath & "\bt7.bat", AppWinStyle.Hide, True)
+                        Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True)
 
                         Timer3.Enabled = False
                         Form1.oktoclose = True
@@ -410,8 +414,8 @@ Public Class runningform
                 End If
 
                 ' Tleft is rebuilt each tick from DateTime.MinValue, so its Hour and Minute give
-                ' the split. 45 becomes 0 hours 45 minutes.
-                tleft = tleft.AddMinutes(My.Settings.timewindowleft)
+                ' the split. 45 becomes 0 hours 45 minutes; a window already ended shows 0.
+                tleft = tleft.AddMinutes(Math.Max(My.Settings.timewindowleft, 0))
 
                 trayicon.Text = "DravaNix: " & tleft.Hour.ToString & " Hours, " & tleft.Minute.ToString & " Mins. Remaining"
                
@@ -485,7 +489,7 @@ Public Class runningform
             quotaover.Close()
             Start("shutdown", "/l")
 
-            Shell(Application.StartupPath & "\bt7.bat", AppWinStyle.Hide, True)
+            Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True)
             Me.Close()
             Try
                 quotaover.Close()
@@ -510,17 +514,17 @@ Public Class runningform
         ' And binds tighter than Or, so either process triggers the batch file only while
         ' killtaskmgretc is True.
         If My.Settings.killtaskmgretc = True And ProcessesRunning("taskmgr") >= 1 Or ProcessesRunning("procexp") >= 1 And My.Settings.killtaskmgretc = True Then
-            Shell(Application.StartupPath & "\bt3.bat", AppWinStyle.Hide, True, 5000)
+            Shell(Chr(34) & Application.StartupPath & "\bt3.bat" & Chr(34), AppWinStyle.Hide, True, 5000)
         End If
         ' The helper is checked by process name on every Timer3 tick and started without waiting
         ' if absent.
         If ProcessesRunning("DravaNix Helper 2.2.1") <= 0 Then
             Try
-                Shell(Application.StartupPath & "\bt6.bat", AppWinStyle.Hide, False)
+                Shell(Chr(34) & Application.StartupPath & "\bt6.bat" & Chr(34), AppWinStyle.Hide, False)
             Catch ex As Exception
                 ' Reached only if Shell throws. It waits for the configuration manager to exit,
                 ' blocking the UI thread and all timers meanwhile.
-                Shell(Application.StartupPath & "\DravaNix Configuration Manager 2.2.1", AppWinStyle.NormalFocus, True)
+                Shell(Chr(34) & Application.StartupPath & "\DravaNix Configuration Manager 2.2.1" & Chr(34), AppWinStyle.NormalFocus, True)
             End Try
         End If
 

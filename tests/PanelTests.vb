@@ -39,11 +39,14 @@ Public Class PanelTests
                   Dim panel = Unlocked()
                   Answer = Function(f) Typed(f, "new", "new")
                   panel.Button2.PerformClick()
-                  Assert.Equal("new", Settings.password)
-                  Answer = Function(f) DialogResult.Cancel
-                  panel.Button2.PerformClick()
-                  Assert.Equal("The password has NOT been changed.", Shown.Last())
-                  Assert.Equal("new", Settings.password)
+                  Assert.NotEqual("new", Settings.password)
+                  Assert.True(DravaNix.passwordenter.passwordmatches("new"))
+                  For Each refused As Func(Of Form, DialogResult) In {Function(f) If(f.Name = "passwordenter", Typed(f, "one", "two"), DialogResult.OK), Function(f) DialogResult.Cancel}
+                      Answer = refused
+                      panel.Button2.PerformClick()
+                      Assert.Equal("The password has NOT been changed.", Shown.Last())
+                  Next
+                  Assert.True(DravaNix.passwordenter.passwordmatches("new"))
               End Sub)
     End Sub
 
@@ -148,6 +151,10 @@ Public Class PanelTests
                   Assert.InRange(Forms.runningform.endtime, Now.AddMinutes(44.9), Now.AddMinutes(45))
                   Assert.Equal("The Quota has been reset, and the Timer is running.", Shown.Single())
                   Assert.False(Settings.onlineover)
+                  panel.NumericUpDown5.Value = 0
+                  panel.Button7.PerformClick()
+                  Assert.Equal("The time until the action has not been set.", Shown.Last())
+                  Assert.Equal(2, Shown.Count)
               End Sub)
     End Sub
 
@@ -231,6 +238,8 @@ Public Class PanelTests
                   panel.RadioButton7.Checked = True
                   Assert.Equal(3, Settings.logoff)
                   Assert.Equal(3, Forms.runningform.logoff)
+                  panel.Button12.PerformClick()
+                  Assert.Equal("/bin/true", Settings.customfile)
               End Sub)
     End Sub
 

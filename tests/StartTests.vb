@@ -36,21 +36,27 @@ Public Class StartTests
                   Assert.True(WaitFor(Function() Shown.Count = 2))
                   Assert.Equal("Would you like to view the help documentation now?", Shown(1))
                   Assert.False(Settings.firstrun)
-                  Assert.Equal("pw1", Settings.password)
+                  Assert.NotEqual("pw1", Settings.password)
+                  Forms.Form1.TextBox1.Text = "pw1"
+                  Forms.Form1.Button1.PerformClick()
+                  Assert.True(Forms.Form1.unlocked)
               End Sub)
     End Sub
 
     <Fact>
-    Public Sub FirstRunCancelClosesTheProgram()
-        RunUi(Sub()
-                  Settings.firstrun = True
-                  Dim panel = Forms.Form1
-                  panel.Show()
-                  Assert.True(WaitFor(Function() panel.IsDisposed, 8))
-                  Assert.Equal({"passwordenter", "You must enter a password to use DravaNix. The application will now close."}, Shown)
-                  Assert.True(Settings.firstrun)
-                  Assert.True(Settings.newpass)
-              End Sub)
+    Public Sub FirstRunCancelOrDifferingEntriesCloseTheProgram()
+        For Each entries As Func(Of Form, DialogResult) In {Function(f) DialogResult.Cancel, Function(f) If(f.Name = "passwordenter", Typed(f, "pw1", "pw2"), DialogResult.OK)}
+            RunUi(Sub()
+                      Settings.firstrun = True
+                      Answer = entries
+                      Dim panel = Forms.Form1
+                      panel.Show()
+                      Assert.True(WaitFor(Function() panel.IsDisposed, 8))
+                      Assert.Equal({"passwordenter", "You must enter a password to use DravaNix. The application will now close."}, Shown)
+                      Assert.True(Settings.firstrun)
+                      Assert.True(Settings.newpass)
+                  End Sub)
+        Next
     End Sub
 
     <Fact>
