@@ -1,7 +1,5 @@
 Imports Microsoft.Win32
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown

@@ -1,6 +1,4 @@
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
     Public Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' Every input is saved before validation. Values rejected by a message below still
         ' persist.

@@ -1,6 +1,4 @@
 Partial Class Form1
-    Inherits System.Windows.Forms.Form
-
     Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
     Public passtime As Integer
     Public unlocked As Boolean

@@ -1,6 +1,4 @@
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
 #Region "Timers/Messageboxes"
     Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         starting = starting + 1
