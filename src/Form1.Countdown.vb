@@ -28,10 +28,10 @@ Partial Public Class Form1
             Else
                 ' Total minutes are minutes plus hours times 60. For example, 1 hour 30 minutes
                 ' gives 90; with a 5-minute warning, warningtime is now plus 85 minutes.
-                temp1 = NumericUpDown5.Value + (NumericUpDown6.Value * 60)
+                countdownmin = NumericUpDown5.Value + (NumericUpDown6.Value * 60)
                 ' endtime is an absolute clock time computed once, so how often Timer2 ticks does
                 ' not change when the action fires.
-                runningform.endtime = DateTime.Now.AddMinutes(temp1)
+                runningform.endtime = DateTime.Now.AddMinutes(countdownmin)
                 runningform.Timer2.Interval = 1000
                 runningform.Timer2.Enabled = True
                 Button3.Text = "Apply and Hide"
@@ -41,7 +41,7 @@ Partial Public Class Form1
                 Else
                     runningform.warned = False
                     runningform.warningmin = NumericUpDown4.Value
-                    runningform.warningtime = DateTime.Now.AddMinutes(temp1 - NumericUpDown4.Value)
+                    runningform.warningtime = DateTime.Now.AddMinutes(countdownmin - NumericUpDown4.Value)
 
 
                 End If
@@ -55,8 +55,8 @@ Partial Public Class Form1
                 MsgBox("The warning time is the same or longer than the shutdown time.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
             Else
 
-                temp1 = NumericUpDown1.Value + (NumericUpDown3.Value * 60)
-                runningform.endtime = DateTime.Now.AddMinutes(temp1)
+                countdownmin = NumericUpDown1.Value + (NumericUpDown3.Value * 60)
+                runningform.endtime = DateTime.Now.AddMinutes(countdownmin)
                 runningform.Timer2.Interval = 1000
                 runningform.Timer2.Enabled = True
                 Button3.Text = "Apply and Hide"
@@ -65,15 +65,15 @@ Partial Public Class Form1
                 Else
                     runningform.warned = False
                     runningform.warningmin = NumericUpDown2.Value
-                    runningform.warningtime = DateTime.Now.AddMinutes(temp1 - NumericUpDown2.Value)
+                    runningform.warningtime = DateTime.Now.AddMinutes(countdownmin - NumericUpDown2.Value)
                 End If
             End If
         ElseIf My.Settings.resume1 And RadioButton4.Checked Then
             ' Resuming uses the saved smin/shour instead of the spin boxes. Only the warning still
             ' comes from NumericUpDown4, and nothing here checks that it is shorter than the
             ' remaining time.
-            temp1 = My.Settings.smin + (My.Settings.shour * 60)
-            runningform.endtime = DateTime.Now.AddMinutes(temp1)
+            countdownmin = My.Settings.smin + (My.Settings.shour * 60)
+            runningform.endtime = DateTime.Now.AddMinutes(countdownmin)
             runningform.Timer2.Interval = 1000
             runningform.Timer2.Enabled = True
             Button3.Text = "Apply and Hide"
@@ -82,7 +82,7 @@ Partial Public Class Form1
             Else
                 runningform.warned = False
                 runningform.warningmin = NumericUpDown4.Value
-                runningform.warningtime = DateTime.Now.AddMinutes(temp1 - NumericUpDown4.Value)
+                runningform.warningtime = DateTime.Now.AddMinutes(countdownmin - NumericUpDown4.Value)
             End If
         ElseIf RadioButton6.Checked Then
             ' This compares the full DateTime values of the two pickers. An end equal to the start
@@ -128,8 +128,8 @@ Partial Public Class Form1
                 MsgBox("The warning time is the same or longer than the shutdown time.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
             Else
 
-                temp1 = NumericUpDown5.Value + (NumericUpDown6.Value * 60)
-                runningform.endtime = DateTime.Now.AddMinutes(temp1)
+                countdownmin = NumericUpDown5.Value + (NumericUpDown6.Value * 60)
+                runningform.endtime = DateTime.Now.AddMinutes(countdownmin)
                 runningform.Timer2.Interval = 1000
                 runningform.Timer2.Enabled = True
                 Button3.Text = "Apply and Hide"
@@ -138,7 +138,7 @@ Partial Public Class Form1
                 Else
                     runningform.warned = False
                     runningform.warningmin = NumericUpDown4.Value
-                    runningform.warningtime = DateTime.Now.AddMinutes(temp1 - NumericUpDown4.Value)
+                    runningform.warningtime = DateTime.Now.AddMinutes(countdownmin - NumericUpDown4.Value)
 
                 End If
             End If
@@ -441,8 +441,8 @@ afterMessage:
             MsgBox("The warning time is the same or longer than the shutdown time.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
         Else
 
-            temp1 = NumericUpDown5.Value + (NumericUpDown6.Value * 60)
-            runningform.endtime = DateTime.Now.AddMinutes(temp1)
+            countdownmin = NumericUpDown5.Value + (NumericUpDown6.Value * 60)
+            runningform.endtime = DateTime.Now.AddMinutes(countdownmin)
             runningform.Timer2.Interval = 1000
             runningform.Timer2.Enabled = True
             If NumericUpDown4.Value = 0 Then
@@ -450,7 +450,7 @@ afterMessage:
             Else
                 runningform.warned = False
                 runningform.warningmin = NumericUpDown4.Value
-                runningform.warningtime = DateTime.Now.AddMinutes(temp1 - NumericUpDown4.Value)
+                runningform.warningtime = DateTime.Now.AddMinutes(countdownmin - NumericUpDown4.Value)
             End If
             MsgBox("The Quota has been reset, and the Timer is running.", MsgBoxStyle.Information)
         End If

@@ -107,7 +107,7 @@ Partial Public Class Form1
 #Region "Radio/Checkboxes"
 
 
-    Private Sub RadioButton4_CheckedChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.CheckedChanged
+    Private Sub RadioButton4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.CheckedChanged
         ' Change to Quota mode
 
         If RadioButton4.Checked = True Then
@@ -156,14 +156,14 @@ Partial Public Class Form1
 
 #Region "Move Form"
 
-    Private Sub pb1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
+    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         Cursor = Cursors.NoMove2D
         mouseTop = Top - Cursor.Position.Y
         mouseLeft = Left - Cursor.Position.X
         moveFrm = True
     End Sub
 
-    Private Sub pb1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
+    Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
         If moveFrm = True Then
             posTop = Cursor.Position.Y
             posLeft = Cursor.Position.X
@@ -172,20 +172,20 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub pb1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseUp
+    Private Sub PictureBox1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseUp
         Cursor = Cursors.Default
         moveFrm = False
 
     End Sub
 
-    Private Sub lb_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label12.MouseDown
+    Private Sub Label12_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label12.MouseDown
         Cursor = Cursors.NoMove2D
         mouseTop = Top - Cursor.Position.Y
         mouseLeft = Left - Cursor.Position.X
         moveFrm = True
     End Sub
 
-    Private Sub lb_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label12.MouseMove
+    Private Sub Label12_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label12.MouseMove
         If moveFrm = True Then
             posTop = Cursor.Position.Y
             posLeft = Cursor.Position.X
@@ -194,18 +194,18 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub lb_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label12.MouseUp
+    Private Sub Label12_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label12.MouseUp
         Cursor = Cursors.Default
         moveFrm = False
     End Sub
-    Private Sub pb2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseDown
+    Private Sub PictureBox5_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseDown
         Cursor = Cursors.NoMove2D
         mouseTop = Top - Cursor.Position.Y
         mouseLeft = Left - Cursor.Position.X
         moveFrm = True
     End Sub
 
-    Private Sub pb2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseMove
+    Private Sub PictureBox5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseMove
         If moveFrm = True Then
             posTop = Cursor.Position.Y
             posLeft = Cursor.Position.X
@@ -214,7 +214,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub pb2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseUp
+    Private Sub PictureBox5_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseUp
         Cursor = Cursors.Default
         moveFrm = False
     End Sub

@@ -58,7 +58,7 @@ Partial Public Class Form1
 
     Public starting As Integer
     Public oktoclose As Boolean 'set only when user presses Apply and Hide. Allows the form to close during the Closing event.
-    Public temp1 As Integer 'minutes of the countdown that Run Immediately and Reset Quota start
+    Public countdownmin As Integer 'minutes of the countdown that Run Immediately and Reset Quota start
     Private mouseTop, mouseLeft, posTop, posLeft As Integer 'where the title strip drag started
     Private moveFrm As Boolean
 

@@ -1,6 +1,5 @@
 Public Class quotaover
     Public oktoclose As Boolean = False
-    Public pausedisabletick As Integer = 0
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         'finish closing operations
         If passwordenter.passwordmatches(TextBox1.Text) Then

@@ -23,15 +23,11 @@ Public Class runningform
     Public overtimecount As Integer
     Public onlinemode As Boolean = False
     Public isonline As Boolean = False
-    Public min1 As Integer = 0
     Public firsttime As Boolean = True
-    Public temp1 As DateTime
-    Public temp2 As TimeSpan
-    Public temp3 As Integer
+    Public idlestart As DateTime
+    Public idletime As TimeSpan
+    Public idleseconds As Integer
     Public savetime As Integer = 0
-    Public temp4 As DateTime
-    Public temp5 As TimeSpan
-    Public temp6 As Integer
     Public tleft As DateTime
     ''' <summary>
     ''' Counts processes by name without the .exe suffix. An empty array has an upper bound of -1,
@@ -99,7 +95,7 @@ Public Class runningform
             RemoveHandler SystemEvents.SessionEnded, AddressOf shuttingdown.sesended
             RemoveHandler SystemEvents.SessionEnding, AddressOf shuttingdown.sesend
             RemoveHandler SystemEvents.PowerModeChanged, AddressOf suspend.suspending
-            RemoveHandler SystemEvents.PowerModeChanged, AddressOf suspend.suspended
+            RemoveHandler SystemEvents.PowerModeChanged, AddressOf suspend.resuming
             ' The session switch handler is removed whatever the setting is now: it may have
             ' changed since Load added it, and removing one that was not added does nothing.
             RemoveHandler SystemEvents.SessionSwitch, AddressOf suspend.seslock
@@ -119,7 +115,7 @@ Public Class runningform
         AddHandler SystemEvents.SessionEnding, AddressOf shuttingdown.sesend
         AddHandler SystemEvents.SessionEnded, AddressOf shuttingdown.sesended
             AddHandler SystemEvents.PowerModeChanged, AddressOf suspend.suspending
-        AddHandler SystemEvents.PowerModeChanged, AddressOf suspend.suspended
+        AddHandler SystemEvents.PowerModeChanged, AddressOf suspend.resuming
         If My.Settings.disableautopause = False Then
             AddHandler SystemEvents.SessionSwitch, AddressOf suspend.seslock
         End If
@@ -226,9 +222,9 @@ Public Class runningform
                     ' browser reappears, so idle time is not charged. For example, 90 idle seconds
                     ' push endtime 90 seconds later. Firsttime is set again so the next idle
                     ' stretch starts from a fresh timestamp.
-                    endtime = endtime.AddSeconds(temp3)
-                    temp2 = TimeSpan.Zero
-                    temp3 = 0
+                    endtime = endtime.AddSeconds(idleseconds)
+                    idletime = TimeSpan.Zero
+                    idleseconds = 0
                     firsttime = True
                     timeleft = endtime - DateTime.Now
                     warningleft = warningtime - DateTime.Now
@@ -296,12 +292,12 @@ Public Class runningform
                     ' Marks when the idle stretch began and freezes the displayed remaining time
                     ' at that moment.
                     If firsttime = True Then
-                        temp1 = DateTime.Now
+                        idlestart = DateTime.Now
                         firsttime = False
                         timeleft = endtime - DateTime.Now
                     End If
-                    temp2 = DateTime.Now - temp1
-                    temp3 = temp2.TotalSeconds
+                    idletime = DateTime.Now - idlestart
+                    idleseconds = idletime.TotalSeconds
                     ' NotifyIcon.Text throws above 63 characters. This longest form reaches about
                     ' 58, so keep the prefix short.
                     trayicon.Text = "Timeout: Not Active, " & timeleft.Hours.ToString & " Hours, " _

@@ -11,7 +11,7 @@ Module suspend
         End If
     End Sub
 
-    Sub suspended(ByVal sender As Object, ByVal e As Microsoft.Win32.PowerModeChangedEventArgs)
+    Sub resuming(ByVal sender As Object, ByVal e As Microsoft.Win32.PowerModeChangedEventArgs)
         ' The pause screen is up only while a countdown is paused.
         If e.Mode = Microsoft.Win32.PowerModes.Resume And pausescreen.Visible = True Then
             pausescreen.resumetimer()
@@ -22,7 +22,7 @@ Module suspend
         If e.Reason = Microsoft.Win32.SessionSwitchReason.SessionLock Then
             suspending(sender, New Microsoft.Win32.PowerModeChangedEventArgs(Microsoft.Win32.PowerModes.Suspend))
         ElseIf e.Reason = Microsoft.Win32.SessionSwitchReason.SessionUnlock Then
-            suspended(sender, New Microsoft.Win32.PowerModeChangedEventArgs(Microsoft.Win32.PowerModes.Resume))
+            resuming(sender, New Microsoft.Win32.PowerModeChangedEventArgs(Microsoft.Win32.PowerModes.Resume))
         End If
     End Sub
 End Module
