@@ -251,8 +251,8 @@ Partial Class Form1
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        My.Forms.passwordenter.Label1.Text = "Please enter a new password for DravaNix." + Chr(13) + Chr(10) +
-        "The password must not be known by the user who this" + Chr(13) + Chr(10) + "software is designed to restrict."
+        My.Forms.passwordenter.Label1.Text = "Please enter a new password for DravaNix." & vbNewLine &
+        "The password must not be known by the user who this" & vbNewLine & "software is designed to restrict."
         My.Forms.passwordenter.TextBox1.Text = ""
         My.Forms.passwordenter.TextBox2.Text = ""
         My.Forms.passwordenter.ShowDialog()

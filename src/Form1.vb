@@ -78,14 +78,12 @@ Partial Public Class Form1
             ' and the settings below are written only after both.
             Shell(Chr(34) & Application.StartupPath & "\bt7.bat" & Chr(34), AppWinStyle.Hide, True)
             Sleep(3000)
-            ' Convert.ToInt32 rounds a fractional Decimal to the nearest even integer, so 2.5
-            ' becomes 2. Whole values pass through unchanged.
-            My.Settings.min = Convert.ToInt32(Me.NumericUpDown1.Value)
-            My.Settings.hour = Convert.ToInt32(Me.NumericUpDown3.Value)
-            My.Settings.warningtime = Convert.ToInt32(Me.NumericUpDown2.Value)
-            My.Settings.warningtime2 = Convert.ToInt32(Me.NumericUpDown4.Value)
-            My.Settings.min1 = Convert.ToInt32(Me.NumericUpDown5.Value)
-            My.Settings.hour1 = Convert.ToInt32(Me.NumericUpDown6.Value)
+            My.Settings.min = Me.NumericUpDown1.Value
+            My.Settings.hour = Me.NumericUpDown3.Value
+            My.Settings.warningtime = Me.NumericUpDown2.Value
+            My.Settings.warningtime2 = Me.NumericUpDown4.Value
+            My.Settings.min1 = Me.NumericUpDown5.Value
+            My.Settings.hour1 = Me.NumericUpDown6.Value
             ' Only the RadioButton1 choice is written here. Any other selection leaves the stored
             ' logoff value as it was.
             If Me.RadioButton1.Checked = True Then
@@ -107,12 +105,12 @@ Partial Public Class Form1
             Else
                 ' This is the same save as above, but runningform is left open and bt7.bat is not
                 ' run.
-                My.Settings.min = Convert.ToInt32(Me.NumericUpDown1.Value)
-                My.Settings.hour = Convert.ToInt32(Me.NumericUpDown3.Value)
-                My.Settings.warningtime = Convert.ToInt32(Me.NumericUpDown2.Value)
-                My.Settings.warningtime2 = Convert.ToInt32(Me.NumericUpDown4.Value)
-                My.Settings.min1 = Convert.ToInt32(Me.NumericUpDown5.Value)
-                My.Settings.hour1 = Convert.ToInt32(Me.NumericUpDown6.Value)
+                My.Settings.min = Me.NumericUpDown1.Value
+                My.Settings.hour = Me.NumericUpDown3.Value
+                My.Settings.warningtime = Me.NumericUpDown2.Value
+                My.Settings.warningtime2 = Me.NumericUpDown4.Value
+                My.Settings.min1 = Me.NumericUpDown5.Value
+                My.Settings.hour1 = Me.NumericUpDown6.Value
                 If Me.RadioButton1.Checked = True Then
                     My.Settings.logoff = 0
                 End If
@@ -312,10 +310,10 @@ Partial Public Class Form1
         ' below changes it.
         Dim majorVersion As Integer = Environment.OSVersion.Version.Major
 
-        If majorVersion.ToString = "6" Then
+        If majorVersion = 6 Then
             Dim minorVersion As Integer = Environment.OSVersion.Version.Minor
 
-            If minorVersion.ToString <> "1" Then 'Windows 7 can work with balloon style tooltips
+            If minorVersion <> 1 Then 'Windows 7 can work with balloon style tooltips
                 ToolTip1.IsBalloon = False
             End If
         End If

@@ -1,6 +1,5 @@
 Imports System.Diagnostics.Process
 Imports Microsoft.Win32
-Imports System.Diagnostics.ProcessStartInfo
 Public Class runningform
     Public endtime As DateTime
     Public timeleft As TimeSpan
